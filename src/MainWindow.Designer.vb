@@ -117,7 +117,7 @@ Partial Class MainWindow
         Me.TextBoxSunGearTeeth.Name = "TextBoxSunGearTeeth"
         Me.TextBoxSunGearTeeth.Size = New System.Drawing.Size(38, 20)
         Me.TextBoxSunGearTeeth.TabIndex = 2
-        Me.TextBoxSunGearTeeth.Text = "10"
+        Me.TextBoxSunGearTeeth.Text = "34"
         '
         'Labelmm1
         '

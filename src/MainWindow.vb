@@ -424,9 +424,9 @@ Public Class MainWindow
         If IO.Path.GetDirectoryName(dirText) = Nothing Then
             DirectoryName = IO.Path.GetFullPath(dirText)
         ElseIf IO.Path.GetFileName(dirText) = "" Then
-            DirectoryName = IO.Path.GetDirectoryName(dirText) + "\"
+            DirectoryName = IO.Path.GetDirectoryName(dirText) + IO.Path.DirectorySeparatorChar
         Else
-            DirectoryName = IO.Path.GetDirectoryName(dirText) + "\" + IO.Path.GetFileName(dirText) + "\"
+            DirectoryName = IO.Path.GetDirectoryName(dirText) + IO.Path.DirectorySeparatorChar + IO.Path.GetFileName(dirText) + IO.Path.DirectorySeparatorChar
         End If
 
         If My.Computer.FileSystem.DirectoryExists(DirectoryName) Then
