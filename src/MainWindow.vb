@@ -501,6 +501,7 @@ Public Class MainWindow
         Dim cultureInfo = New System.Globalization.CultureInfo("en-US", False)
         PointFormat = cultureInfo.NumberFormat
         PointFormat.NumberDecimalSeparator = "."
+        PointFormat.NumberGroupSeparator = ""
 
         Dim dxfWriter As System.IO.StreamWriter
         dxfWriter = Nothing
@@ -690,6 +691,7 @@ Public Class MainWindow
         Dim cultureInfo = New System.Globalization.CultureInfo("en-US", False)
         PointFormat = cultureInfo.NumberFormat
         PointFormat.NumberDecimalSeparator = "."
+        PointFormat.NumberGroupSeparator = ""
 
         Dim svgWriter As System.IO.StreamWriter
         svgWriter = Nothing

@@ -70,6 +70,21 @@ Public Class OutputPanelTests
         Assert.Equal(2 * 5 * 50 + 1, polylines(0).GetAttribute("points").Count(Function(c) c = ","c))
     End Sub
 
+    ''' <summary>
+    ''' Module 10 on a 200-tooth ring puts coordinates past 1000 mm: no group separator may split them.
+    ''' </summary>
+    <Fact>
+    Public Sub LargeSetKeepsPlainNumbers()
+        Enter(window, window.TextBoxModule, "10")
+        Enter(window, window.TextBoxInternalGearTeeth, "-200")
+        Enter(window, window.TextBoxGearPoints, "1")
+        Assert.Equal({"File successfully saved!"}, Save("OK"))
+
+        Dim lines As String() = File.ReadAllLines(Path.Combine(folder, "Gear.dxf"))
+        Assert.Contains("1020.00000000", lines)
+        Assert.DoesNotContain(lines, Function(line) line.Contains(","))
+    End Sub
+
     <Fact>
     Public Sub ExistingFileIsOverwrittenOnlyAfterOk()
         Dim target As String = Path.Combine(folder, "Gear.dxf")
