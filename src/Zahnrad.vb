@@ -52,8 +52,9 @@ Public Class Zahnrad
 
     ''' <summary>
     ''' For each of the |z| pieces, one flank from rInnen out to rAussen and the other back. psi is half
-    ''' the piece's angle at radius r: a quarter pitch on the pitch circle, narrowing outward along
-    ''' the involute of the base circle, and constant (a radial flank) inside the base circle.
+    ''' the piece's angle at radius r, the same for every piece: a quarter pitch on the pitch circle,
+    ''' narrowing outward along the involute of the base circle, and constant (a radial flank) inside
+    ''' the base circle.
     ''' </summary>
     Private Sub GenerateOutline(ByVal rInnen As Double, ByVal rAussen As Double)
         Dim z As Integer = Math.Abs(ZaehneZahl)
@@ -62,12 +63,12 @@ Public Class Zahnrad
         Dim r, psi, mitte As Double
 
         ReDim Punkte(2 * (nPunkte + 1) * z, 1)
-        For k = 0 To z - 1
-            mitte = 2 * Math.PI * k / z
-            n = 2 * (nPunkte + 1) * k
-            For i = 0 To nPunkte
-                r = rInnen + (rAussen - rInnen) * i / nPunkte
-                psi = Math.PI / (2 * z) + Involute(Eingriffswinkel) - Involute(Math.Acos(rGrund / Math.Max(r, rGrund)))
+        For i = 0 To nPunkte
+            r = rInnen + (rAussen - rInnen) * i / nPunkte
+            psi = Math.PI / (2 * z) + Involute(Eingriffswinkel) - Involute(Math.Acos(rGrund / Math.Max(r, rGrund)))
+            For k = 0 To z - 1
+                mitte = 2 * Math.PI * k / z
+                n = 2 * (nPunkte + 1) * k
                 Punkte(n + i, 0) = r * Math.Sin(mitte - psi)
                 Punkte(n + i, 1) = r * Math.Cos(mitte - psi)
                 Punkte(n + 2 * nPunkte + 1 - i, 0) = r * Math.Sin(mitte + psi)
