@@ -184,6 +184,7 @@ Public Class MainWindow
             e.Graphics.DrawPolygon(penholder, Msp)
 
         End If
+        penholder.Dispose() : penred.Dispose() : penblue.Dispose() : pengreen.Dispose() : penviolett.Dispose() : penorange.Dispose() : penyellow.Dispose()
 
     End Sub
 
@@ -200,6 +201,7 @@ Public Class MainWindow
 
         e.Graphics.DrawLine(penred, C(0) - 10, C(1), C(0) + 10, C(1))
         e.Graphics.DrawLine(penred, C(0), C(1) - 10, C(0), C(1) + 10)
+        penred.Dispose()
     End Sub
 
     ''' <summary>
@@ -214,6 +216,7 @@ Public Class MainWindow
         h = CType((2 * Zoom * Radius), Integer)
 
         e.Graphics.DrawEllipse(penholder, x, y, w, h)
+        penholder.Dispose()
     End Sub
 
     Private Sub DrawZahnstange(ByVal e As System.Windows.Forms.PaintEventArgs, ByVal Zahnr As Zahnrad, ByVal CenterGear() As Integer, ByVal Zoom As Double)
@@ -268,6 +271,7 @@ Public Class MainWindow
         sp(10).Y = CType(CenterGear(1) - zefb, Integer)
 
         e.Graphics.DrawPolygon(pengreen, sp)
+        pengreen.Dispose()
     End Sub
 
     ''' <summary>
@@ -288,11 +292,10 @@ Public Class MainWindow
             Else
                 ZahnradInternal.ZaehneZahl = -10 : TextBoxInternalGearTeeth.Text = "-10"
             End If
-            ' For z between -200 and -10, |z + 6| equals |z| - 6, so test and assignment use the
-            ' same cap: 44 planet teeth for a 50-tooth ring. The planet handler uses the tighter
-            ' cap |z|/2 - 2.
-            If (ZahnradPlanet.ZaehneZahl > Math.Abs(ZahnradInternal.ZaehneZahl + 6)) Then
-                ZahnradPlanet.ZaehneZahl = Math.Abs(ZahnradInternal.ZaehneZahl) - 6
+            ' Same cap |z|/2 - 2 as the planet handler, so the sun keeps at least 3 teeth: 23
+            ' planet teeth for a 50-tooth ring.
+            If (ZahnradPlanet.ZaehneZahl > Math.Abs(ZahnradInternal.ZaehneZahl) / 2 - 2) Then
+                ZahnradPlanet.ZaehneZahl = CType(Math.Abs(ZahnradInternal.ZaehneZahl / 2) - 2, Int32)
                 TextBoxPlanetGearTeeth.Text = ZahnradPlanet.ZaehneZahl
             End If
 

@@ -59,9 +59,13 @@ Public Class GearParameterTests
         Enter(window, window.TextBoxInternalGearTeeth, "-60")
         Assert.Equal("44", window.TextBoxSunGearTeeth.Text)
         Assert.Equal("Planets interfere with sun gear!", window.Check2.Text)
+        Enter(window, window.TextBoxInternalGearTeeth, "-16")
+        Assert.Equal("6", window.TextBoxPlanetGearTeeth.Text)
+        Assert.Equal("4", window.TextBoxSunGearTeeth.Text)
+        window.Refresh()
         Assert.Equal("-10", Enter(window, window.TextBoxInternalGearTeeth, "-5"))
-        Assert.Equal("4", window.TextBoxPlanetGearTeeth.Text)
-        Assert.Equal("2", window.TextBoxSunGearTeeth.Text)
+        Assert.Equal("3", window.TextBoxPlanetGearTeeth.Text)
+        Assert.Equal("4", window.TextBoxSunGearTeeth.Text)
         Assert.Equal("-10", Enter(window, window.TextBoxInternalGearTeeth, "x"))
     End Sub
 
