@@ -12,7 +12,7 @@ Public Class MainWindow
     ''' the sun gets 50 - 2*8 = 34 teeth. The Check labels stay blank until one of the Leave
     ''' handlers runs.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MainWindow_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ZahnradInternal = New Zahnrad(TextBoxModule.Text, TextBoxInternalGearTeeth.Text, 100)
         ZahnradPlanet = New Zahnrad(TextBoxModule.Text, TextBoxPlanetGearTeeth.Text, 100)
         ' The internal gear's tooth count is held negative, so negating it gives the ring's count.
@@ -26,7 +26,7 @@ Public Class MainWindow
         TextBoxDirectory.Text = MyDocsPath()
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDraw.Click
+    Private Sub ButtonDraw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDraw.Click
 
 
         ' All recalculation happens in the Paint handler, so repainting is enough. The Leave
@@ -372,7 +372,7 @@ Public Class MainWindow
     ''' non-numeric input becomes 1. The checks need no update because the module cancels out of
     ''' both.
     ''' </summary>
-    Private Sub TextBoxGearModule_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxModule.Leave
+    Private Sub TextBoxModule_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxModule.Leave
         ' Calculates parameters based on values of inputpanel
         If Not IsNothing(ZahnradInternal) Then
             If IsNumeric(TextBoxModule.Text) Then
@@ -441,7 +441,7 @@ Public Class MainWindow
                     If RadioButton1.Checked Then
                         ' The writers return 1 on success and 0 after a caught exception they have
                         ' already reported, so only success shows a message.
-                        If WriteDXF3() Then
+                        If WriteDXF() Then
                             MessageBox.Show("File successfully saved!", " ")
                         End If
                     Else
@@ -452,7 +452,7 @@ Public Class MainWindow
                 End If
             Else
                 If RadioButton1.Checked Then
-                    If WriteDXF3() Then
+                    If WriteDXF() Then
                         MessageBox.Show("File successfully saved!", " ")
                     End If
                 Else
@@ -492,7 +492,7 @@ Public Class MainWindow
     ''' polylines, and each planet with an axle circle. In the group codes, 0 starts an entity,
     ''' 10/20 are X/Y, 40 is a radius, and 70 = 1 marks the polyline closed.
     ''' </summary>
-    Function WriteDXF3() As Integer
+    Function WriteDXF() As Integer
         ' Writes a dxf R12 file from current values
         Const GERRORS As Integer = 0
         Const GNOERRORS As Integer = 1
@@ -676,7 +676,7 @@ Public Class MainWindow
         End Try
 
         ' Returning 1 makes the caller's If true.
-        WriteDXF3 = GNOERRORS
+        WriteDXF = GNOERRORS
 
     End Function
 
@@ -748,7 +748,7 @@ Public Class MainWindow
                 ' Calculate rotation for odd teeth numbers
                 Dim rot, cos, sin, x, y As Double
                 rot = 0
-                ' Same even-planet test as Paint and WriteDXF3.
+                ' Same even-planet test as Paint and WriteDXF.
                 If (ZahnradPlanet.ZaehneZahl + 1) Mod 2 <> 0 Then
                     rot = (0.5 / ZahnradSun.ZaehneZahl) * 2 * 3.1415926
                 End If
