@@ -102,7 +102,7 @@ Public Class MainWindow
         ' Planets are spaced evenly at phi = I/n of a full turn, so 6 planets sit 60° apart. The
         ' first sits at phi = 0, straight below the centre on screen, because the offset is R*sin
         ' on X and R*cos on Y.
-        For I = 0 To 1 * (nPlaneten - 1)
+        For I = 0 To nPlaneten - 1
             ' Current angle of the planet
 
             phi = I / nPlaneten * 2 * 3.1415926
@@ -132,21 +132,12 @@ Public Class MainWindow
 
         ' Pen
         Dim penholder As New Pen(Color.Black, 2)
-        Dim penred As New Pen(Color.Red, 2)
-        Dim penblue As New Pen(Color.Blue, 2)
         Dim pengreen As New Pen(Color.Green, 2)
-        Dim penviolett As New Pen(Color.Violet, 2)
-        Dim penorange As New Pen(Color.Orange, 2)
         Dim penyellow As New Pen(Color.Yellow, 2)
 
         ' Array of points
         Dim Msp(2 * (Zahnr.nPunkte + 1) * System.Math.Abs(Zahnr.ZaehneZahl)) As Point
 
-        Dim boxx, boxy, boxw, boxh As Integer
-        boxx = CType((Center(0) - Zoom * Zahnr.Modul), Integer)
-        boxy = CType((Center(1) - Zoom * Zahnr.Modul), Integer)
-        boxw = CType((2 * Zoom * Zahnr.Modul), Integer)
-        boxh = CType((2 * Zoom * Zahnr.Modul), Integer)
         Dim mcos, sinus, tcos, tsin As Double
 
         ' The rotation x' = cos*x + sin*y, y' = -sin*x + cos*y is the same as in the DXF and SVG
@@ -184,7 +175,7 @@ Public Class MainWindow
             e.Graphics.DrawPolygon(penholder, Msp)
 
         End If
-        penholder.Dispose() : penred.Dispose() : penblue.Dispose() : pengreen.Dispose() : penviolett.Dispose() : penorange.Dispose() : penyellow.Dispose()
+        penholder.Dispose() : pengreen.Dispose() : penyellow.Dispose()
 
     End Sub
 
@@ -479,10 +470,7 @@ Public Class MainWindow
             .Description = "Select the destination directory"
 
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
-                ' ButtonSave reassigns FileName from TextBoxFileName before writing, so only the
-                ' text box keeps this path.
-                FileName = .SelectedPath
-                TextBoxDirectory.Text = FileName
+                TextBoxDirectory.Text = .SelectedPath
             End If
         End With
     End Sub
@@ -498,11 +486,9 @@ Public Class MainWindow
         Const GNOERRORS As Integer = 1
 
         ' Set Output-format
-        Dim PointFormat As System.Globalization.NumberFormatInfo
         ' The culture is fixed and ignores user overrides, so the decimal separator does not
         ' depend on the Windows regional settings.
-        Dim cultureInfo = New System.Globalization.CultureInfo("en-US", False)
-        PointFormat = cultureInfo.NumberFormat
+        Dim PointFormat As System.Globalization.NumberFormatInfo = New System.Globalization.CultureInfo("en-US", False).NumberFormat
         PointFormat.NumberDecimalSeparator = "."
         PointFormat.NumberGroupSeparator = ""
 
@@ -600,7 +586,7 @@ Public Class MainWindow
             ' Planetteeth
 
             Dim I As Integer
-            For I = 0 To (1 * (nPlaneten - 1))
+            For I = 0 To nPlaneten - 1
 
                 ' Current angle of the planet
                 Dim phi, gamma, cos, sin, cosp, sinp, planetmovement As Double
@@ -690,9 +676,7 @@ Public Class MainWindow
         Const GNOERRORS As Integer = 1
 
         ' Set Output-format
-        Dim PointFormat As System.Globalization.NumberFormatInfo
-        Dim cultureInfo = New System.Globalization.CultureInfo("en-US", False)
-        PointFormat = cultureInfo.NumberFormat
+        Dim PointFormat As System.Globalization.NumberFormatInfo = New System.Globalization.CultureInfo("en-US", False).NumberFormat
         PointFormat.NumberDecimalSeparator = "."
         PointFormat.NumberGroupSeparator = ""
 
@@ -766,7 +750,7 @@ Public Class MainWindow
             ' Planetteeth
 
             Dim I As Integer
-            For I = 0 To (1 * (nPlaneten - 1))
+            For I = 0 To nPlaneten - 1
 
                 ' Current angle of the planet
                 Dim phi, gamma, cos, sin, cosp, sinp, planetmovement As Double
@@ -798,11 +782,7 @@ Public Class MainWindow
 
                 ix = planetmovement * sin
                 iy = planetmovement * cos
-                ' Overwriting ihalfwidth is harmless only because the header that used it is
-                ' already written.
-                ihalfwidth = ZahnradInternal.Modul
-
-                svgWriter.WriteLine("<circle cx=""" + ix.ToString("N8", PointFormat) + """ cy=""" + iy.ToString("N8", PointFormat) + """ r=""" + ihalfwidth.ToString("N8", PointFormat) + """ style=""stroke:red;stroke-width:0.2%;fill:none""/>")
+                svgWriter.WriteLine("<circle cx=""" + ix.ToString("N8", PointFormat) + """ cy=""" + iy.ToString("N8", PointFormat) + """ r=""" + ZahnradInternal.Modul.ToString("N8", PointFormat) + """ style=""stroke:red;stroke-width:0.2%;fill:none""/>")
 
 
             Next
@@ -909,9 +889,7 @@ Public Class MainWindow
 
     Public Function MyDocsPath() As String
 
-        Dim docsPath As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments
-
-        Return docsPath
+        Return My.Computer.FileSystem.SpecialDirectories.MyDocuments
 
     End Function
 
